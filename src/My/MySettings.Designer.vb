@@ -230,5 +230,39 @@ Namespace My
                 Me("DockingMonitor") = value
             End Set
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://url-shortener.example")>  _
+        Public ReadOnly Property UrlShortenerUrl() As String
+            Get
+                Return CType(Me("UrlShortenerUrl"),String)
+            End Get
+        End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://quickclipboard.example")>  _
+        Public ReadOnly Property UpdateServerUrl() As String
+            Get
+                Return CType(Me("UpdateServerUrl"),String)
+            End Get
+        End Property
     End Class
+End Namespace
+
+Namespace My
+    
+    <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
+     Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+    Friend Module MySettingsProperty
+        
+        <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
+        Friend ReadOnly Property Settings() As Global.QuickClipBoard.My.MySettings
+            Get
+                Return Global.QuickClipBoard.My.MySettings.Default
+            End Get
+        End Property
+    End Module
 End Namespace
