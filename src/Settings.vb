@@ -308,7 +308,7 @@ Public Class Settings
     Public Function checkForUpdates()
         ' The current version is sent in the query. doCheckForUpdates treats only the exact reply
         ' "new" as an update.
-        Dim url = "https://quickclipboard.example/latest.php?curver=" & My.Application.Info.Version.ToString()
+        Dim url = My.Settings.UpdateServerUrl & "/latest.php?curver=" & My.Application.Info.Version.ToString()
         Dim myWebClient As New System.Net.WebClient
         ' WebClient errors are not caught here, so a network failure reaches the caller as an
         ' exception.
@@ -317,7 +317,7 @@ Public Class Settings
 
     Public Sub downloadLatestUpdate()
         Dim downloadPath As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\Downloads"
-        Dim dl_url As String = "https://quickclipboard.example/latest.php?dl=1"
+        Dim dl_url As String = My.Settings.UpdateServerUrl & "/latest.php?dl=1"
         My.Computer.Network.DownloadFile(dl_url, downloadPath & "\QuickClipBoard.zip")
     End Sub
 

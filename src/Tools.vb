@@ -403,7 +403,7 @@ Public Class Tools
         Dim urlfin As String
         ' The input is escaped and Nothing is sent as an empty value. With format=simple the reply
         ' body is returned unchanged.
-        urlfin = "https://url-shortener.example/yourls-api.php?signature=YOUR_SIGNATURE&action=shorturl&format=simple&url=" & Uri.EscapeDataString(If(urlin, ""))
+        urlfin = My.Settings.UrlShortenerUrl & "/yourls-api.php?signature=YOUR_SIGNATURE&action=shorturl&format=simple&url=" & Uri.EscapeDataString(If(urlin, ""))
         Dim myClient As New WebClient
         ' Network or HTTP failures propagate as WebException.
         Dim content As String = myClient.DownloadString(urlfin)
