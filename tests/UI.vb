@@ -1,0 +1,121 @@
+''' <summary>
+''' Runs each test body on one STA thread, where the program's default form instances (Main,
+''' Settings, ...) live, and answers the modal dialogs that the program opens there.
+''' </summary>
+Public Module UI
+    Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly worker As Threading.Thread = StartWorker()
+    Private ReadOnly answers As New Queue(Of Action(Of Form))
+    Private ReadOnly answered As New HashSet(Of Form)
+    Private answerTimer As Timer
+
+    Private Function StartWorker() As Threading.Thread
+        Dim thread As New Threading.Thread(Sub()
+                                               For Each body In work.GetConsumingEnumerable()
+                                                   body()
+                                               Next
+                                           End Sub)
+        thread.IsBackground = True
+        thread.SetApartmentState(Threading.ApartmentState.STA)
+        thread.Start()
+        Return thread
+    End Function
+
+    Public Sub Run(body As Action)
+        Dim failure As Exception = Nothing
+        Using done As New Threading.ManualResetEventSlim()
+            work.Add(Sub()
+                         Try
+                             body()
+                             Application.DoEvents()
+                         Catch ex As Exception
+                             failure = ex
+                         Finally
+                             answers.Clear()
+                             done.Set()
+                         End Try
+                     End Sub)
+            done.Wait()
+        End Using
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
+    End Sub
+
+    ''' <summary>Answers the next modal dialogs that open, one step each, in order.</summary>
+    Public Sub Answer(ParamArray steps As Action(Of Form)())
+        For Each stepToTake In steps
+            answers.Enqueue(stepToTake)
+        Next
+        If answerTimer Is Nothing Then
+            answerTimer = New Timer With {.Interval = 50}
+            AddHandler answerTimer.Tick, AddressOf AnswerOpenDialog
+        End If
+        answerTimer.Start()
+    End Sub
+
+    Private Sub AnswerOpenDialog(sender As Object, e As EventArgs)
+        Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
+        If dialog Is Nothing OrElse answers.Count = 0 Then Return
+        answered.Add(dialog)
+        Dim stepToTake = answers.Dequeue()
+        If answers.Count = 0 Then answerTimer.Stop()
+        stepToTake(dialog)
+    End Sub
+
+    Public Function Controls(Of T As Control)(parent As Control) As IEnumerable(Of T)
+        Return parent.Controls.OfType(Of T)().Concat(parent.Controls.Cast(Of Control)().SelectMany(Function(c) Controls(Of T)(c)))
+    End Function
+
+    Public Function Press(buttonText As String) As Action(Of Form)
+        Return Sub(dialog) Controls(Of Button)(dialog).First(Function(b) b.Text.Replace("&", "") = buttonText).PerformClick()
+    End Function
+
+    Public Function Describe(dialog As Form) As String
+        Return dialog.GetType().FullName & ": " & String.Join(", ", Controls(Of Control)(dialog).Select(Function(c) c.GetType().Name & "[" & c.Name & "]='" & c.Text & "'"))
+    End Function
+End Module
+
+''' <summary>
+''' Starts the program's main window the way a fresh start would: default settings, the given
+''' lines in data\qcbs1.txt to qcbs3.txt beside the program, and the default Main instance
+''' loaded and shown. Must run inside UI.Run.
+''' </summary>
+Friend Module Program
+    Public ReadOnly Property Forms As Global.QuickClipBoard.My.MyProject.MyForms
+        Get
+            Return Global.QuickClipBoard.My.MyProject.Forms
+        End Get
+    End Property
+
+    Public ReadOnly Property Settings As Global.QuickClipBoard.My.MySettings
+        Get
+            Return Global.QuickClipBoard.My.MySettings.Default
+        End Get
+    End Property
+
+    Public Function DataFile(tab As Integer) As String
+        Return Path.Combine(Application.StartupPath, "data", "qcbs" & tab & ".txt")
+    End Function
+
+    Public Function Start(Optional tab1 As String() = Nothing, Optional tab2 As String() = Nothing, Optional tab3 As String() = Nothing) As Global.QuickClipBoard.Main
+        For Each openForm In Application.OpenForms.Cast(Of Form)().ToList()
+            openForm.Close()
+        Next
+        Settings.Reset()
+        For Each folder In {"data", "logs", "backups", "temp"}
+            If Directory.Exists(Path.Combine(Application.StartupPath, folder)) Then Directory.Delete(Path.Combine(Application.StartupPath, folder), True)
+        Next
+        Directory.CreateDirectory(Path.Combine(Application.StartupPath, "data"))
+        Dim tabs = {tab1, tab2, tab3}
+        For number = 1 To 3
+            If tabs(number - 1) IsNot Nothing Then File.WriteAllLines(DataFile(number), tabs(number - 1))
+        Next
+        Global.QuickClipBoard.Main.curTab = 0
+        Forms.Main.Show()
+        Application.DoEvents()
+        Return Forms.Main
+    End Function
+
+    Public Function Lines(tab As Integer) As String()
+        Return File.ReadAllLines(DataFile(tab))
+    End Function
+End Module
