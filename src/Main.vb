@@ -311,7 +311,11 @@ Public Class Main
                 Dim parts As String() =
                     line.Split(New String() {"####"}, StringSplitOptions.RemoveEmptyEntries)
                 Dim row As String() = New String() {parts(0), parts(1)}
-                dgv.Rows.Add(row)
+                ' The cells get their values before the row joins the grid, so loading raises no
+                ' CellValueChanged. Mono raises it for Rows.Add(values), which rewrote the file.
+                Dim newRow As New DataGridViewRow
+                newRow.CreateCells(dgv, row)
+                dgv.Rows.Add(newRow)
                 ' The text part also goes into the tray Quick Select list.
                 ToolStripComboBox1.ComboBox.Items.Add(parts(1))
             End If
@@ -791,7 +795,7 @@ Public Class Main
         End If
     End Sub
 
-    Private Sub NotifyIcon1_DoubleClick(sender As Object, e As EventArgs) Handles NotifyIcon1.DoubleClick
+    Private Sub NotifyIcon1_DoubleClick(sender As Object, e As EventArgs) Handles NotifyIcon1.DoubleClick, ToolStripMenuItem_show.Click
 
         ShowApp()
 

@@ -69,9 +69,36 @@ Public Module UI
         Return Sub(dialog) Controls(Of Button)(dialog).First(Function(b) b.Text.Replace("&", "") = buttonText).PerformClick()
     End Function
 
-    Public Function Describe(dialog As Form) As String
-        Return dialog.GetType().FullName & ": " & String.Join(", ", Controls(Of Control)(dialog).Select(Function(c) c.GetType().Name & "[" & c.Name & "]='" & c.Text & "'"))
+    ''' <summary>Types the text into the dialog's box and presses OK.</summary>
+    Public Function Type(text As String) As Action(Of Form)
+        Return Sub(dialog)
+                   Controls(Of TextBox)(dialog).First().Text = text
+                   Press("OK")(dialog)
+               End Sub
     End Function
+
+    ''' <summary>Chooses the path in a file dialog and presses its Open or Save button.</summary>
+    Public Function Choose(path As String, button As String) As Action(Of Form)
+        Return Sub(dialog)
+                   Controls(Of ComboBox)(dialog).Where(Function(c) c.GetType() Is GetType(ComboBox)).OrderBy(Function(c) c.Top).First().Text = path
+                   Press(button)(dialog)
+               End Sub
+    End Function
+
+    ''' <summary>Raises an event as a user's action does, through the control's On... method.</summary>
+    Public Sub Raise(target As Object, onMethod As String, args As Object)
+        Try
+            target.GetType().GetMethod(onMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(target, {args})
+        Catch ex As Reflection.TargetInvocationException
+            Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(ex.InnerException).Throw()
+        End Try
+    End Sub
+
+    ''' <summary>Clicks a button cell of a grid: the clicked cell becomes the current one.</summary>
+    Public Sub ClickCell(grid As DataGridView, column As Integer, row As Integer)
+        grid.CurrentCell = grid(column, row)
+        Raise(grid, "OnCellContentClick", New DataGridViewCellEventArgs(column, row))
+    End Sub
 End Module
 
 ''' <summary>
