@@ -16,7 +16,7 @@ server=stubs/StubServer/bin/Release/net48/StubServer.exe
 # Downloads folders are there on Windows too.
 mkdir -p ~/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/run ~/Desktop ~/Downloads
 
-# The update package that the servers hand out; tests/App.config points the program at 18765.
+# The update package that the servers hand out; the tests point the program at 18765.
 python3 -m zipfile -c "$out/update-package.zip" src/bin/Release/net48/QuickClipBoard.exe
 Xvfb :87 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 & xvfb=$!
 mono "$server" 18765 2.0.0.0 "$out/update-package.zip" & newer=$!

@@ -123,11 +123,16 @@ Friend Module Program
         Return Path.Combine(Application.StartupPath, "data", "qcbs" & tab & ".txt")
     End Function
 
-    Public Function Start(Optional tab1 As String() = Nothing, Optional tab2 As String() = Nothing, Optional tab3 As String() = Nothing) As Global.QuickClipBoard.Main
+    Public Function Start(Optional tab1 As String() = Nothing, Optional tab2 As String() = Nothing, Optional tab3 As String() = Nothing, Optional withSettings As Action = Nothing) As Global.QuickClipBoard.Main
         For Each openForm In Application.OpenForms.Cast(Of Form)().ToList()
             openForm.Close()
         Next
         Settings.Reset()
+        ' The tests' app domain has no program config under Mono: point the program at the
+        ' stand-in server that the test command starts.
+        Settings("UrlShortenerUrl") = "http://127.0.0.1:18765"
+        Settings("UpdateServerUrl") = "http://127.0.0.1:18765"
+        If withSettings IsNot Nothing Then withSettings()
         For Each folder In {"data", "logs", "backups", "temp"}
             If Directory.Exists(Path.Combine(Application.StartupPath, folder)) Then Directory.Delete(Path.Combine(Application.StartupPath, folder), True)
         Next
