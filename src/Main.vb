@@ -296,6 +296,10 @@ Public Class Main
         '------------------- loop through lines in file -----------------
         '# reset counter
         Dim counter As Integer = 0
+        ' Leaves the cell that EditOnEnter opened without committing it. Mono commits it on
+        ' Rows.Clear even unchanged, and the CellValueChanged handler then wrote this grid's row
+        ' into the current tab's file.
+        dgv.CancelEdit()
         dgv.Rows.Clear()
         ' Setting ColumnCount to 2 drops the button columns from a previous load. Without this,
         ' every reload would add another Copy and Delete pair.
