@@ -248,15 +248,15 @@ Public Class Settings
         Dim timeStamp As String = DateTime.Now.ToString("yyyyMMddHHmmss")
         Dim fileName1 As String = "qcbs1_backup_" & timeStamp & ".txt"
         Dim filePath1 As String = System.IO.Path.Combine(Main.backupPath, fileName1)
-        My.Computer.FileSystem.CopyFile(Main.GetCurTabPath(), filePath1, True)
+        My.Computer.FileSystem.CopyFile(Main.newPath1, filePath1, True)
 
         Dim fileName2 As String = "qcbs2_backup_" & timeStamp & ".txt"
         Dim filePath2 As String = System.IO.Path.Combine(Main.backupPath, fileName2)
-        My.Computer.FileSystem.CopyFile(Main.GetCurTabPath(), filePath2, True)
+        My.Computer.FileSystem.CopyFile(Main.newPath2, filePath2, True)
 
         Dim fileName3 As String = "qcbs3_backup_" & timeStamp & ".txt"
         Dim filePath3 As String = System.IO.Path.Combine(Main.backupPath, fileName3)
-        My.Computer.FileSystem.CopyFile(Main.GetCurTabPath(), filePath3, True)
+        My.Computer.FileSystem.CopyFile(Main.newPath3, filePath3, True)
 
         Tools.ShowToast("Backtups created", "Backups created", 3000)
 

@@ -36,16 +36,20 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub DebugLogShowsWhatWasLogged()
+    Public Sub DebugLogIsWrittenOnlyWhenSwitchedOnAndShown()
         UI.Run(Sub()
                    Program.Start()
-                   Forms.DebugLog.Show()
+                   Dim window = Forms.Settings
+                   window.Show()
+                   window.BtnDebugLog.PerformClick()
                    Assert.StartsWith("No debug log yet", Forms.DebugLog.TextBox_log.Text)
                    Forms.DebugLog.Close()
-                   Settings.DebugLog = True
-                   Global.QuickClipBoard.Tools.Log("a line to find")
-                   Forms.DebugLog.Show()
-                   Assert.Contains("a line to find", Forms.DebugLog.TextBox_log.Text)
+
+                   window.CheckBox_enabledebuglog.Checked = True
+                   window.BtnDebugLog.PerformClick()
+                   Dim logfile = Path.Combine(Application.StartupPath, "logs", "qcbs_log_" & Date.Now.ToString("yyyyMMdd") & ".txt")
+                   Assert.Contains("set DebugLog : True", File.ReadAllText(logfile))
+                   Assert.Contains("set DebugLog : True", Forms.DebugLog.TextBox_log.Text)
                End Sub)
     End Sub
 End Class

@@ -56,6 +56,8 @@ Public Module UI
         Dim dialog As Form = Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not answered.Contains(f))
         If dialog Is Nothing OrElse answers.Count = 0 Then Return
         answered.Add(dialog)
+        ' Mono shows a file dialog's form again on its next ShowDialog.
+        AddHandler dialog.VisibleChanged, Sub() If Not dialog.Visible Then answered.Remove(dialog)
         Dim stepToTake = answers.Dequeue()
         If answers.Count = 0 Then answerTimer.Stop()
         stepToTake(dialog)
