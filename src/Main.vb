@@ -342,7 +342,6 @@ Public Class Main
         End If
 
         Dim copyButton As New DataGridViewButtonColumn
-        dgv.Columns.Add(copyButton)
         copyButton.HeaderText = copy
         copyButton.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         copyButton.Text = copytxt
@@ -352,9 +351,11 @@ Public Class Main
         copyButton.UseColumnTextForButtonValue = True
         copyButton.Width = 60
         copyButton.MinimumWidth = 60
+        ' Added once set up: Mono gives the cells of the loaded rows only the settings that a
+        ' column has when it joins the grid, so the buttons showed no text.
+        dgv.Columns.Add(copyButton)
 
         Dim deleteButton As New DataGridViewButtonColumn
-        dgv.Columns.Add(deleteButton)
         deleteButton.HeaderText = delete
         deleteButton.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleCenter
         deleteButton.Text = deletetxt
@@ -363,6 +364,7 @@ Public Class Main
         deleteButton.UseColumnTextForButtonValue = True
         deleteButton.Width = 60
         deleteButton.MinimumWidth = 60
+        dgv.Columns.Add(deleteButton)
 
         dgv.Columns(0).SortMode = DataGridViewColumnSortMode.NotSortable
         dgv.Columns(1).SortMode = DataGridViewColumnSortMode.NotSortable

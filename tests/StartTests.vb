@@ -15,7 +15,7 @@ Public Class StartTests
                    Assert.Equal("Greeting", grid.Rows(1).Cells(0).Value)
                    Assert.Equal("Hello there", grid.Rows(1).Cells(1).Value)
                    Assert.Equal({"Name", "Text", "Copy", "Delete"}, grid.Columns.Cast(Of DataGridViewColumn)().Select(Function(c) c.HeaderText).ToArray())
-                   Assert.Equal("X", DirectCast(grid.Columns(3), DataGridViewButtonColumn).Text)
+                   Assert.Equal({"Copy", "X"}, {grid(2, 1).FormattedValue, grid(3, 1).FormattedValue})
                    Assert.Equal({"Private", "Work", "Fun"}, main.TabControl1.TabPages.Cast(Of TabPage)().Select(Function(p) p.Text).ToArray())
                End Sub)
     End Sub
