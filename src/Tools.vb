@@ -192,6 +192,8 @@ Public Class Tools
             dataGridViewCellStyle1.ForeColor = Color.White
             ' Set the selection background color to All the Rows
             dataGridViewCellStyle1.SelectionBackColor = Color.FromArgb(50, 50, 50)
+            ' Mono takes no font from the grid for a style that has none, and painted nothing.
+            dataGridViewCellStyle1.Font = Main.DataGridView1.Font
             ' One style object is shared by all three grids, so changing it later changes every
             ' grid.
             Main.DataGridView1.DefaultCellStyle = dataGridViewCellStyle1
@@ -203,6 +205,7 @@ Public Class Tools
             dataGridViewCellStyle2.BackColor = Color.FromArgb(30, 30, 30)
             dataGridViewCellStyle2.ForeColor = Color.White
             dataGridViewCellStyle2.Padding = New Padding(0, 5, 0, 5)
+            dataGridViewCellStyle2.Font = Main.DataGridView1.Font
             Main.DataGridView1.ColumnHeadersDefaultCellStyle = dataGridViewCellStyle2
             Main.DataGridView2.ColumnHeadersDefaultCellStyle = dataGridViewCellStyle2
             Main.DataGridView3.ColumnHeadersDefaultCellStyle = dataGridViewCellStyle2

@@ -20,12 +20,15 @@ Public Class SettingsTests
                    Assert.Equal({True, False, False, True, True, True, True, True},
                                 {Settings.DarkMode, Settings.EnableQuickChange, Settings.EnableToast, Settings.StartMinimized,
                                  Settings.DebugLog, Settings.CheckUpdatesOnStart, Settings.UseUrlShort, Settings.DisableDocking})
-                   Assert.Equal({"TopLeft", "Tab 3"}, {Settings.AppPosition, Settings.StartTab})
+                   Assert.Equal({"TopLeft", "Tab 3", "DISPLAY1 (Primary)"}, {Settings.AppPosition, Settings.StartTab, Settings.DockingMonitor})
 
                    window.CheckBox_disabledocking.Checked = False
                    window.Close()
                    Assert.Equal(Drawing.Point.Empty, main.Location)
                    Assert.Equal(Drawing.Color.Black, main.BackColor)
+                   Using picture As New Drawing.Bitmap(main.Width, main.Height)
+                       main.DataGridView1.DrawToBitmap(picture, main.DataGridView1.ClientRectangle)
+                   End Using
                End Sub)
     End Sub
 

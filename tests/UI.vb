@@ -129,7 +129,12 @@ Friend Module Program
         For Each openForm In Application.OpenForms.Cast(Of Form)().ToList()
             openForm.Close()
         Next
-        Settings.Reset()
+        ' A first start: no saved settings (Mono keeps them in a folder named after the tests).
+        Dim appData = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
+        For Each saved In Directory.GetDirectories(appData).SelectMany(Function(folder) Directory.GetDirectories(folder, "QuickClipBoard.Tests*"))
+            Directory.Delete(saved, True)
+        Next
+        Settings.Reload()
         ' The tests' app domain has no program config under Mono: point the program at the
         ' stand-in server that the test command starts.
         Settings("UrlShortenerUrl") = "http://127.0.0.1:18765"
