@@ -1,8 +1,7 @@
 Public Class DebugLog
 
     Private Sub DebugLog_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        ' The same file that Tools.Log writes today.
-        Dim logfile As String = System.IO.Path.Combine(Main.logPath, "qcbs_log_" & DateTime.Now.ToString("yyyyMMdd") & ".txt")
+        Dim logfile As String = Tools.LogFilePath()
         If System.IO.File.Exists(logfile) Then
             TextBox_log.Text = System.IO.File.ReadAllText(logfile)
         Else

@@ -16,14 +16,19 @@ Public Class Tools
     Public Shared Sub Log(logtxt As String)
         ' Nothing is written unless DebugLog is on.
         If My.Settings.DebugLog = True Then
-            ' One file per day, named qcbs_log_yyyyMMdd.txt. AppendAllText creates it on first
-            ' use.
-            Dim logfilename = DateTime.Now.ToString("yyyyMMdd")
-            logfilename = "qcbs_log_" & logfilename & ".txt"
-            ' The timestamp uses the current culture's date format.
-            System.IO.File.AppendAllText(System.IO.Path.Combine(Main.logPath, logfilename), DateTime.Now & " : " & logtxt.ToString() & Environment.NewLine)
+            ' AppendAllText creates today's file on first use. The timestamp uses the current
+            ' culture's date format.
+            System.IO.File.AppendAllText(LogFilePath(), DateTime.Now & " : " & logtxt.ToString() & Environment.NewLine)
         End If
     End Sub
+
+    ''' <summary>
+    ''' One file per day, named qcbs_log_yyyyMMdd.txt. Log writes it and the DebugLog window
+    ''' shows it.
+    ''' </summary>
+    Public Shared Function LogFilePath() As String
+        Return System.IO.Path.Combine(Main.logPath, "qcbs_log_" & DateTime.Now.ToString("yyyyMMdd") & ".txt")
+    End Function
 
     Public Shared Sub ShowToast(strTitle As String, str As String, settime As Integer)
         ' The message is logged whether or not the balloon is shown.

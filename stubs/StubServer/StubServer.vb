@@ -37,10 +37,8 @@ Module StubServer
                 Dim url As String = query("url")
                 If query("action") <> "shorturl" OrElse String.IsNullOrEmpty(url) Then
                     context.Response.StatusCode = 400
-                ElseIf shortLinks.ContainsKey(url) Then
-                    Reply(context, shortLinks(url))
                 Else
-                    shortLinks(url) = "https://shortener.example/" & (shortLinks.Count + 1)
+                    If Not shortLinks.ContainsKey(url) Then shortLinks(url) = "https://shortener.example/" & (shortLinks.Count + 1)
                     Reply(context, shortLinks(url))
                 End If
             Case "/latest.php"
