@@ -119,18 +119,23 @@ Public Class Restore
                     If myTextFile.Contains("qcbs1") Then
                         Tools.Log("selItem contains : qcbs1")
                         If CheckBox_clearbeforerestore.Checked Then
+                            ' As in LoadQCBS: Mono commits the open cell edit on Rows.Clear, and
+                            ' CellValueChanged then wrote that row into the current tab's file.
+                            Main.DataGridView1.CancelEdit()
                             Main.DataGridView1.Rows.Clear()
                         End If
                         curfilepath = Main.newPath1
                     ElseIf myTextFile.Contains("qcbs2") Then
                         Tools.Log("selItem contains : qcbs2")
                         If CheckBox_clearbeforerestore.Checked Then
+                            Main.DataGridView2.CancelEdit()
                             Main.DataGridView2.Rows.Clear()
                         End If
                         curfilepath = Main.newPath2
                     ElseIf myTextFile.Contains("qcbs3") Then
                         Tools.Log("selItem contains : qcbs3")
                         If CheckBox_clearbeforerestore.Checked Then
+                            Main.DataGridView3.CancelEdit()
                             Main.DataGridView3.Rows.Clear()
                         End If
                         curfilepath = Main.newPath3

@@ -93,7 +93,11 @@ Public Class SettingsTests
                    Dim restore = Forms.Restore
                    restore.Show()
                    Assert.Equal(3, restore.ListBox1.Items.Count)
-                   restore.ListBox1.SetSelected(restore.ListBox1.Items.IndexOf(restore.ListBox1.Items.Cast(Of String)().First(Function(item) item.StartsWith("qcbs2"))), True)
+                   Dim selectOnly = Sub(list As String)
+                                        restore.ListBox1.ClearSelected()
+                                        restore.ListBox1.SetSelected(restore.ListBox1.Items.IndexOf(restore.ListBox1.Items.Cast(Of String)().First(Function(item) item.StartsWith(list))), True)
+                                    End Sub
+                   selectOnly("qcbs2")
                    Assert.Contains("B - b", restore.ListBox2.Items.Cast(Of String)())
 
                    UI.Answer(UI.Press("Yes"))
@@ -105,6 +109,16 @@ Public Class SettingsTests
                    Assert.Equal({"B####b"}, Lines(2))
                    Assert.Equal({"A####a"}, Lines(1))
                    Assert.Equal(1, Forms.Main.DataGridView2.Rows.Count)
+
+                   ' Another list's grid with its cell edit open, as after a reload.
+                   Dim otherGrid = Forms.Main.DataGridView1
+                   otherGrid.CurrentCell = otherGrid(0, 0)
+                   otherGrid.BeginEdit(False)
+                   selectOnly("qcbs1")
+                   UI.Answer(UI.Press("Yes"))
+                   restore.BtnRestore.PerformClick()
+                   Assert.Equal({"B####b"}, Lines(2))
+                   Assert.Equal({"A####a"}, Lines(1))
                End Sub)
     End Sub
 
