@@ -82,6 +82,11 @@ Public Class Main
 
 
     Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        ' Mono raises Load again each time the window handle is re-created, as changing
+        ' ShowInTaskbar on hide and show does; Windows raises it once. The work runs once.
+        Static loaded As Boolean
+        If loaded Then Return
+        loaded = True
         Log("************* APP START ***************")
         '# Set gridview settings
         DataGridView1.ClipboardCopyMode = DataGridViewClipboardCopyMode.EnableWithoutHeaderText
@@ -161,6 +166,13 @@ Public Class Main
         Call LoadQCBS(newPath2, DataGridView2)
         Call LoadQCBS(newPath3, DataGridView3)
 
+        '# Check for update
+        ' Asked before the timer below starts: a tick while the question is open would hide the
+        ' form inside Load, which the show after Load undoes.
+        If My.Settings.CheckUpdatesOnStart Then
+            Settings.doCheckForUpdates()
+        End If
+
         If My.Settings.StartMinimized Then
             NotifyIcon1.ShowBalloonTip(5, My.Application.Info.ProductName, "DoubleClick on the Icon to restore the application.", ToolTipIcon.Info)
             ' Hiding inside Load would be undone when the form is shown right after Load, so a 100
@@ -182,10 +194,6 @@ Public Class Main
         RegisterHotKey(Me.Handle, 9, KEY_ALT, Keys.S)
         RegisterHotKey(Me.Handle, 10, KEY_ALT, Keys.W)
 
-        '# Check for update
-        If My.Settings.CheckUpdatesOnStart Then
-            Settings.doCheckForUpdates()
-        End If
         Log("************* APP START DONE ***************")
     End Sub
 
@@ -440,6 +448,13 @@ Public Class Main
                                   TextFormatFlags.HorizontalCenter Or TextFormatFlags.VerticalCenter)
         End If
 
+    End Sub
+
+    Private Sub DataGridViews_HandleCreatedOrBindingContextChanged(sender As Object, e As EventArgs) Handles DataGridView1.HandleCreated, DataGridView2.HandleCreated, DataGridView3.HandleCreated, DataGridView1.BindingContextChanged, DataGridView2.BindingContextChanged, DataGridView3.BindingContextChanged
+        ' Mono re-creates the grids' windows on hide and show, and then commits each grid's open
+        ' cell edit even unchanged: CellValueChanged wrote a hidden tab's row into the current
+        ' tab's file. As in LoadQCBS, the open edit is cancelled first.
+        sender.CancelEdit()
     End Sub
 
     Private Sub DataGridView1_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged

@@ -109,7 +109,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub HideThenShowFromTheTrayIconAndItsMenu()
         UI.Run(Sub()
-                   Dim main = Program.Start()
+                   Dim main = Program.Start(tab1:={"A####a"}, tab2:={"B####b"})
                    main.BtnClose.PerformClick()
                    Assert.False(main.Visible)
                    Assert.False(main.ShowInTaskbar)
@@ -120,6 +120,10 @@ Public Class MainWindowTests
                    main.BtnClose.PerformClick()
                    main.ToolStripMenuItem_show.PerformClick()
                    Assert.True(main.Visible)
+                   main.TabControl1.SelectedIndex = 1
+                   Application.DoEvents()
+                   Assert.Equal({"A####a"}, Lines(1))
+                   Assert.Equal({"B####b"}, Lines(2))
                End Sub)
     End Sub
 

@@ -35,15 +35,30 @@ Public Class ServerTests
     End Sub
 
     <Fact>
-    Public Sub StartAsksToVisitTheSiteWhenANewVersionIsOut()
+    Public Sub StartMinimizedAsksOnceAboutANewVersionAndShowsAgainFromTheTray()
         UI.Run(Sub()
-                   Dim question As String = Nothing
-                   UI.Answer(Sub(dialog)
-                                 question = dialog.Text
-                                 UI.Press("No")(dialog)
-                             End Sub)
-                   Program.Start(withSettings:=Sub() Settings.CheckUpdatesOnStart = True)
-                   Assert.Equal("Update available", question)
+                   Dim questions As New List(Of String)
+                   Dim answerNo As Action(Of Form) = Sub(dialog)
+                                                        questions.Add(dialog.Text)
+                                                        UI.Press("No")(dialog)
+                                                    End Sub
+                   UI.Answer(Enumerable.Repeat(answerNo, 10).ToArray())
+                   Dim main = Program.Start(withSettings:=Sub()
+                                                              Settings.StartMinimized = True
+                                                              Settings.CheckUpdatesOnStart = True
+                                                          End Sub)
+                   Dim waitPastTheTimer = Sub()
+                                              Dim until = Date.Now.AddMilliseconds(500)
+                                              While Date.Now < until
+                                                  Application.DoEvents()
+                                              End While
+                                          End Sub
+                   waitPastTheTimer()
+                   Assert.False(main.Visible)
+                   UI.Raise(main.NotifyIcon1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                   waitPastTheTimer()
+                   Assert.True(main.Visible)
+                   Assert.Equal({"Update available"}, questions)
                End Sub)
     End Sub
 
