@@ -319,9 +319,10 @@ Public Class Main
         dgv.Columns(1).SortMode = DataGridViewColumnSortMode.NotSortable
         For Each line As String In allData
             If line <> "" Then
-                ' Split on the #### separator
+                ' Split on the first #### separator. Empty parts are kept, so a cleared Name or
+                ' Text cell loads as an empty cell.
                 Dim parts As String() =
-                    line.Split(New String() {"####"}, StringSplitOptions.RemoveEmptyEntries)
+                    line.Split(New String() {"####"}, 2, StringSplitOptions.None)
                 Dim row As String() = New String() {parts(0), parts(1)}
                 ' The cells get their values before the row joins the grid, so loading raises no
                 ' CellValueChanged. Mono raises it for Rows.Add(values), which rewrote the file.

@@ -4,9 +4,10 @@ Public Class Restore
 
     Private Sub Restore_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        ' filelist is Shared and outlives this form, so it is reset here to stay aligned with this
-        ' instance's ListBox1.
+        ' filelist and filelistSelected are Shared and outlive this form, so they are reset here
+        ' to stay aligned with this instance's ListBox1, where nothing is selected yet.
         filelist.Clear()
+        filelistSelected.Clear()
 
         Dim backupFiles As String()
         backupFiles = System.IO.Directory.GetFiles(Main.backupPath, "qcbs*_backup_*.txt")
@@ -79,9 +80,10 @@ Public Class Restore
                 Else
                     Dim result() As String
 
-                    ' Every '#' is a separator, and empty pieces are dropped, so "abc####def"
-                    ' gives {"abc", "def"}. Only the first two pieces are shown.
-                    result = line.Split("####".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+                    ' Split on the first "####", as LoadQCBS does, so "abc####d#f" gives
+                    ' {"abc", "d#f"}. A line without it shows an empty text.
+                    result = line.Split(New String() {"####"}, 2, StringSplitOptions.None)
+                    ReDim Preserve result(1)
 
                     ListBox2.Items.Add(result(0) + " - " + result(1))
                 End If
@@ -160,10 +162,12 @@ Public Class Restore
                             Else
                                 Dim result() As String
 
-                                result = line.Split("####".ToCharArray, StringSplitOptions.RemoveEmptyEntries)
+                                result = line.Split(New String() {"####"}, 2, StringSplitOptions.None)
+                                ReDim Preserve result(1)
 
                                 ' Pieces are trimmed and joined again with "####", so entries are
-                                ' written in one form whatever spacing the backup had.
+                                ' written in one form whatever spacing the backup had. A line
+                                ' without "####" is written with an empty text.
                                 file.WriteLine(Trim(result(0)) + "####" + Trim(result(1)))
                             End If
 

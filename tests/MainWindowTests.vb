@@ -45,9 +45,17 @@ Public Class MainWindowTests
         UI.Run(Sub()
                    Dim main = Program.Start(tab1:={"A####a", "B####b", "C####c"})
                    Dim grid = main.DataGridView1
+                   ' A cleared cell is saved, and loads again as an empty cell.
+                   grid.CurrentCell = grid(1, 2)
+                   grid.BeginEdit(True)
+                   grid.EditingControl.Text = ""
+                   grid.EndEdit()
+                   main.Btn_Order.PerformClick()
+                   Assert.Equal("", grid(1, 2).Value)
+
                    grid.CurrentCell = grid(1, 1)
                    grid(1, 1).Value = "  changed  "
-                   Assert.Equal({"A####a", "B####changed", "C####c"}, Lines(1))
+                   Assert.Equal({"A####a", "B####changed", "C####"}, Lines(1))
                End Sub)
     End Sub
 

@@ -83,11 +83,11 @@ Public Class SettingsTests
     <Fact>
     Public Sub BackupThenRestoreOneList()
         UI.Run(Sub()
-                   Program.Start(tab1:={"A####a"}, tab2:={"B####b"}, tab3:={"C####c"}).TabControl1.SelectedIndex = 1
+                   Program.Start(tab1:={"A####a"}, tab2:={"B####b"}, tab3:={"C####c#1", "D####"}).TabControl1.SelectedIndex = 1
                    Forms.Settings.Show()
                    Forms.Settings.Btn_Backup.PerformClick()
                    Dim backups = Directory.GetFiles(Path.Combine(Application.StartupPath, "backups")).OrderBy(Function(f) f).ToArray()
-                   Assert.Equal({"A####a", "B####b", "C####c"}, backups.Select(Function(f) File.ReadAllLines(f).Single()).ToArray())
+                   Assert.Equal({"A####a", "B####b", "C####c#1", "D####"}, backups.SelectMany(Function(f) File.ReadAllLines(f)).ToArray())
 
                    File.WriteAllLines(DataFile(2), {"New####new"})
                    Dim restore = Forms.Restore
@@ -119,6 +119,22 @@ Public Class SettingsTests
                    restore.BtnRestore.PerformClick()
                    Assert.Equal({"B####b"}, Lines(2))
                    Assert.Equal({"A####a"}, Lines(1))
+
+                   ' Opened again, nothing is selected and nothing is restored.
+                   restore.Close()
+                   restore = Forms.Restore
+                   restore.Show()
+                   UI.Answer(UI.Press("Yes"))
+                   restore.BtnRestore.PerformClick()
+                   Assert.Equal({"A####a"}, Lines(1))
+
+                   ' A text with "#" in it, and an empty text, are shown and restored whole.
+                   selectOnly("qcbs3")
+                   Assert.Equal({"C - c#1", "D - "}, restore.ListBox2.Items.Cast(Of String)().Skip(3).ToArray())
+                   restore.CheckBox_clearbeforerestore.Checked = True
+                   UI.Answer(UI.Press("Yes"))
+                   restore.BtnRestore.PerformClick()
+                   Assert.Equal({"C####c#1", "D####"}, Lines(3))
                End Sub)
     End Sub
 
