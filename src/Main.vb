@@ -317,6 +317,16 @@ Public Class Main
         dgv.Columns(0).Width = 200
         dgv.Columns(1).Name = "Text"
         dgv.Columns(1).SortMode = DataGridViewColumnSortMode.NotSortable
+        ' The tray Quick Select list holds the texts of all three grids: it is filled again with
+        ' the other two grids' texts, and the loop below adds this grid's.
+        ToolStripComboBox1.ComboBox.Items.Clear()
+        For Each otherGrid As DataGridView In {DataGridView1, DataGridView2, DataGridView3}
+            If otherGrid IsNot dgv Then
+                For Each otherRow As DataGridViewRow In otherGrid.Rows
+                    If Not otherRow.IsNewRow Then ToolStripComboBox1.ComboBox.Items.Add(otherRow.Cells(1).Value)
+                Next
+            End If
+        Next
         For Each line As String In allData
             If line <> "" Then
                 ' Split on the first #### separator. Empty parts are kept, so a cleared Name or

@@ -143,6 +143,8 @@ Public Class MainWindowTests
                    Assert.Equal({"alpha", "beta"}, quick.Items.Cast(Of String)().ToArray())
                    quick.SelectedIndex = 1
                    Assert.Equal("beta", Clipboard.GetText())
+                   main.Btn_Order.PerformClick()
+                   Assert.Equal({"alpha", "beta"}, quick.Items.Cast(Of String)().OrderBy(Function(text) text).ToArray())
 
                    Settings.EnableQuickChange = False
                    main.ContextMenuStripSystray.Show(0, 0)
