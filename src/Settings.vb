@@ -230,7 +230,7 @@ Public Class Settings
         SaveFileDialog1.FileName = "QuickClipBoard_export_" & today & ".zip"
         SaveFileDialog1.InitialDirectory = downloadPath
         If SaveFileDialog1.ShowDialog() = DialogResult.OK Then
-            My.Computer.FileSystem.MoveFile(Main.tempPath & tempExportFile, SaveFileDialog1.FileName)
+            My.Computer.FileSystem.MoveFile(Main.tempPath & tempExportFile, SaveFileDialog1.FileName, True)
             Tools.ShowToast("Data export done", "Data export has been completed", 3000)
         End If
 

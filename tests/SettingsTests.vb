@@ -146,6 +146,11 @@ Public Class SettingsTests
                    Forms.Settings.Show()
                    UI.Answer(UI.Choose(zip, "Save"))
                    Forms.Settings.Btn_Export.PerformClick()
+                   ' Saved again over the same file, confirmed in the save dialog. Its question opens
+                   ' inside the Save click, so that click is made after this answer returns.
+                   UI.Answer(Sub(dialog) dialog.BeginInvoke(Sub() UI.Choose(zip, "Save")(dialog)), UI.Press("OK"))
+                   Forms.Settings.Btn_Export.PerformClick()
+                   Assert.False(Directory.Exists(Path.Combine(Application.StartupPath, "temp")))
                    Using archive = IO.Compression.ZipFile.OpenRead(zip)
                        Assert.Equal({"qcbs1.txt", "qcbs2.txt", "qcbs3.txt"}, archive.Entries.Select(Function(entry) entry.FullName).OrderBy(Function(name) name).ToArray())
                    End Using
