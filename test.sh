@@ -18,7 +18,7 @@ mkdir -p ~/.mono/registry/CurrentUser/software/microsoft/windows/currentversion/
 
 # The update package that the servers hand out; the tests point the program at 18765.
 python3 -m zipfile -c "$out/update-package.zip" src/bin/Release/net48/QuickClipBoard.exe
-Xvfb :87 -screen 0 1280x1024x24 -nolisten tcp >/dev/null 2>&1 & xvfb=$!
+Xvfb :87 +xinerama -screen 0 1280x1024x24 -screen 1 1024x768x24 -nolisten tcp >/dev/null 2>&1 & xvfb=$!
 mono "$server" 18765 2.0.0.0 "$out/update-package.zip" & newer=$!
 mono "$server" 18766 1.0.0.0 "$out/update-package.zip" & current=$!
 trap 'kill $xvfb $newer $current 2>/dev/null' EXIT

@@ -105,20 +105,20 @@ Public Class Tools
             Main.TabControl1.Location = New Point(0, 31)
 
             Dim dockscreen = Screen.PrimaryScreen
-            ' A setting that contains DISPLAY1 takes the primary branch, which places the form by
-            ' the primary WorkingArea from (0,0), so the taskbar is excluded. Other monitors use
-            ' their full Bounds, taskbar included.
-            If Not My.Settings.DockingMonitor.Contains("DISPLAY1") Then
+            ' The primary monitor, marked "(Primary)" by GetScreensList, takes the primary branch,
+            ' which places the form by the primary WorkingArea from (0,0), so the taskbar is
+            ' excluded. Other monitors use their full Bounds, taskbar included.
+            If Not My.Settings.DockingMonitor.Contains("(Primary)") Then
                 Dim screens As New List(Of String)
                 For Each s In Screen.AllScreens
                     Point.Add(s.Bounds.Location, New Size(100, 100))
 
                     Dim dev = s.DeviceName
                     screens.Add(dev)
-                    ' The match is by substring on the full device name. If several screens match,
-                    ' the last one wins. If none match, the primary screen is used.
-                    If dev.Contains(My.Settings.DockingMonitor) Then
-                        MsgBox(s.ToString)
+                    ' The device name is matched as GetScreensList shows it, so DISPLAY1 does not
+                    ' match DISPLAY10. If none match, the primary screen is used.
+                    If dev.Replace("\\.\", "") = My.Settings.DockingMonitor Then
+                        Log(s.ToString)
                         dockscreen = s
                     End If
                 Next

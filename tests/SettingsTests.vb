@@ -23,7 +23,15 @@ Public Class SettingsTests
                    Assert.Equal({"TopLeft", "Tab 3", "DISPLAY1 (Primary)"}, {Settings.AppPosition, Settings.StartTab, Settings.DockingMonitor})
 
                    window.CheckBox_disabledocking.Checked = False
+                   ' The test display has a second screen: docking to it shows no message box.
+                   window.ComboBox_dockingmonitor.Text = Screen.AllScreens.Single(Function(s) Not s.Primary).DeviceName.Replace("\\.\", "")
+                   Dim told = False
+                   UI.Answer(Sub(box)
+                                 told = True
+                                 UI.Press("OK")(box)
+                             End Sub)
                    window.Close()
+                   Assert.False(told)
                    Assert.Equal(Drawing.Point.Empty, main.Location)
                    Assert.Equal(Drawing.Color.Black, main.BackColor)
                    Using picture As New Drawing.Bitmap(main.Width, main.Height)
