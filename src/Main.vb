@@ -25,13 +25,19 @@ Public Class Main
     Public Shared Function CreateDC(<MarshalAs(UnmanagedType.LPStr)> lpszDriver As String, <MarshalAs(UnmanagedType.LPStr)> lpszDevice As String, <MarshalAs(UnmanagedType.LPStr)> lpszOutput As String, lpInitData As IntPtr) As IntPtr
     End Function
 
+    <DllImport("gdi32.dll")>
+    Public Shared Function DeleteDC(ByVal hDC As IntPtr) As Boolean
+    End Function
+
     Public Shared Function GetScalleFactor(index As Integer) As Double
         ' index must be a valid position in Screen.AllScreens, or this throws. VB's / on two
         ' Integers yields a Double, so the ratio is not truncated: 2880 / 1440 gives 2.0.
         Dim hdc As IntPtr = CreateDC(Screen.AllScreens(index).DeviceName, Nothing, Nothing, IntPtr.Zero)
         ' DeviceCap.HORZRES - 8
         ' DeviceCap.DESKTOPVERTRES - 118
-        Return GetDeviceCaps(hdc, 118) / GetDeviceCaps(hdc, 8)
+        Dim factor As Double = GetDeviceCaps(hdc, 118) / GetDeviceCaps(hdc, 8)
+        DeleteDC(hdc)
+        Return factor
     End Function
 
     Public Const KEY_SHIFT As Integer = &H10

@@ -309,10 +309,11 @@ Public Class Settings
         ' The current version is sent in the query. doCheckForUpdates treats only the exact reply
         ' "new" as an update.
         Dim url = My.Settings.UpdateServerUrl & "/latest.php?curver=" & My.Application.Info.Version.ToString()
-        Dim myWebClient As New System.Net.WebClient
-        ' WebClient errors are not caught here, so a network failure reaches the caller as an
-        ' exception.
-        Return myWebClient.DownloadString(url)
+        Using myWebClient As New System.Net.WebClient
+            ' WebClient errors are not caught here, so a network failure reaches the caller as an
+            ' exception.
+            Return myWebClient.DownloadString(url)
+        End Using
     End Function
 
     Public Sub downloadLatestUpdate()

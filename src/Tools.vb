@@ -382,11 +382,11 @@ Public Class Tools
 
         My.Computer.FileSystem.CreateDirectory(Main.tempPath)
 
-        Dim archive = ZipFile.Open(fName, ZipArchiveMode.Read)
-        ' ExtractToDirectory throws if a target file already exists, which is why the temp folder
-        ' is cleared and recreated first.
-        archive.ExtractToDirectory(Main.tempPath)
-        archive.Dispose()
+        Using archive = ZipFile.Open(fName, ZipArchiveMode.Read)
+            ' ExtractToDirectory throws if a target file already exists, which is why the temp
+            ' folder is cleared and recreated first.
+            archive.ExtractToDirectory(Main.tempPath)
+        End Using
     End Sub
 
     Public Shared Function IsValidURL(ByVal url As String) As Boolean
