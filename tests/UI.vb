@@ -18,6 +18,9 @@ Public Module UI
         thread.IsBackground = True
         thread.SetApartmentState(Threading.ApartmentState.STA)
         thread.Start()
+        ' Closes the last test's windows before the tests' domain unloads: under Mono, a tray icon
+        ' left to its finalizer can make the unload time out.
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Run(Sub() Application.OpenForms.Cast(Of Form)().ToList().ForEach(Sub(openForm) openForm.Close()))
         Return thread
     End Function
 
