@@ -20,7 +20,7 @@ Public Module UI
         thread.Start()
         ' Closes the last test's windows before the tests' domain unloads: under Mono, a tray icon
         ' left to its finalizer can make the unload time out.
-        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Run(Sub() Application.OpenForms.Cast(Of Form)().ToList().ForEach(Sub(openForm) openForm.Close()))
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Run(AddressOf CloseOpenForms)
         Return thread
     End Function
 
@@ -129,9 +129,7 @@ Friend Module Program
     End Function
 
     Public Function Start(Optional tab1 As String() = Nothing, Optional tab2 As String() = Nothing, Optional tab3 As String() = Nothing, Optional withSettings As Action = Nothing) As Global.QuickClipBoard.Main
-        For Each openForm In Application.OpenForms.Cast(Of Form)().ToList()
-            openForm.Close()
-        Next
+        CloseOpenForms()
         ' A first start: no saved settings (Mono keeps them in a folder named after the tests).
         Dim appData = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
         For Each saved In Directory.GetDirectories(appData).SelectMany(Function(folder) Directory.GetDirectories(folder, "QuickClipBoard.Tests*"))
@@ -156,6 +154,12 @@ Friend Module Program
         Application.DoEvents()
         Return Forms.Main
     End Function
+
+    Public Sub CloseOpenForms()
+        For Each openForm In Application.OpenForms.Cast(Of Form)().ToList()
+            openForm.Close()
+        Next
+    End Sub
 
     Public Function Lines(tab As Integer) As String()
         Return File.ReadAllLines(DataFile(tab))
