@@ -46,11 +46,11 @@ Public Class Main
     ''' &amp;H1 is passed as fsModifiers to RegisterHotKey, where it is the Alt modifier flag. The
     ''' virtual key goes in the vk argument.
     ''' </summary>
-    Public Const KEY_ALT As Integer = &H1
+    Public Const MOD_ALT As Integer = &H1
     ''' <summary>
-    ''' WM_HOTKEY. WndProc matches only this message and reads the hotkey id from WParam.
+    ''' WndProc matches only this message and reads the hotkey id from WParam.
     ''' </summary>
-    Public Const _HOTKEY As Integer = &H312
+    Public Const WM_HOTKEY As Integer = &H312
 
     Public Const webpage As String = "http://homepage.example"
     Public Const urlwebpage As String = "https://shortener.example/yourls-api.php?signature=YOUR_SIGNATURE&action=shorturl"
@@ -189,23 +189,23 @@ Public Class Main
         End If
 
         '# Register hotkeys (Alt + key)
-        RegisterHotKey(Me.Handle, 1, KEY_ALT, Keys.D1)
-        RegisterHotKey(Me.Handle, 2, KEY_ALT, Keys.D2)
-        RegisterHotKey(Me.Handle, 3, KEY_ALT, Keys.D3)
-        RegisterHotKey(Me.Handle, 4, KEY_ALT, Keys.O)
-        RegisterHotKey(Me.Handle, 5, KEY_ALT, Keys.N)
-        RegisterHotKey(Me.Handle, 6, KEY_ALT, Keys.A)
-        RegisterHotKey(Me.Handle, 7, KEY_ALT, Keys.H)
-        RegisterHotKey(Me.Handle, 8, KEY_ALT, Keys.E)
-        RegisterHotKey(Me.Handle, 9, KEY_ALT, Keys.S)
-        RegisterHotKey(Me.Handle, 10, KEY_ALT, Keys.W)
+        RegisterHotKey(Me.Handle, 1, MOD_ALT, Keys.D1)
+        RegisterHotKey(Me.Handle, 2, MOD_ALT, Keys.D2)
+        RegisterHotKey(Me.Handle, 3, MOD_ALT, Keys.D3)
+        RegisterHotKey(Me.Handle, 4, MOD_ALT, Keys.O)
+        RegisterHotKey(Me.Handle, 5, MOD_ALT, Keys.N)
+        RegisterHotKey(Me.Handle, 6, MOD_ALT, Keys.A)
+        RegisterHotKey(Me.Handle, 7, MOD_ALT, Keys.H)
+        RegisterHotKey(Me.Handle, 8, MOD_ALT, Keys.E)
+        RegisterHotKey(Me.Handle, 9, MOD_ALT, Keys.S)
+        RegisterHotKey(Me.Handle, 10, MOD_ALT, Keys.W)
 
         Log("************* APP START DONE ***************")
     End Sub
 
     Protected Overrides Sub WndProc(ByRef m As Message)
 
-        If m.Msg = _HOTKEY Then
+        If m.Msg = WM_HOTKEY Then
 
             Dim idHotkey As IntPtr = m.WParam
 

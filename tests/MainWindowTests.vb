@@ -157,7 +157,7 @@ Public Class MainWindowTests
     Public Sub HotkeysDoWhatWndProcSays()
         UI.Run(Sub()
                    Dim main = Program.Start()
-                   Dim hotkey = Sub(id As Integer) UI.Raise(main, "WndProc", Message.Create(main.Handle, Global.QuickClipBoard.Main._HOTKEY, New IntPtr(id), IntPtr.Zero))
+                   Dim hotkey = Sub(id As Integer) UI.Raise(main, "WndProc", Message.Create(main.Handle, Global.QuickClipBoard.Main.WM_HOTKEY, New IntPtr(id), IntPtr.Zero))
                    hotkey(2)
                    Assert.Equal(1, main.TabControl1.SelectedIndex)
                    Assert.Equal(1, Global.QuickClipBoard.Main.curTab)
