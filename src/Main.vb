@@ -29,7 +29,7 @@ Public Class Main
     Public Shared Function DeleteDC(ByVal hDC As IntPtr) As Boolean
     End Function
 
-    Public Shared Function GetScalleFactor(index As Integer) As Double
+    Public Shared Function GetScaleFactor(index As Integer) As Double
         ' index must be a valid position in Screen.AllScreens, or this throws. VB's / on two
         ' Integers yields a Double, so the ratio is not truncated: 2880 / 1440 gives 2.0.
         Dim hdc As IntPtr = CreateDC(Screen.AllScreens(index).DeviceName, Nothing, Nothing, IntPtr.Zero)
