@@ -27,7 +27,7 @@ Public Class Restore
                 'qcsb - 2021 - 09 - 02
                 Dim arrSplit As String() = filename.Split(New Char() {"_"c})
 
-                Dim Ascuii As String = arrSplit(0)
+                Dim listName As String = arrSplit(0)
                 ' With a name like "qcbs1_backup_20210902143000.txt", arrSplit(2) is
                 ' "20210902143000.txt", giving year 2021, month 09, day 02 and time 143000. Names
                 ' with fewer than three "_" parts, or a third part shorter than 14 characters,
@@ -38,8 +38,7 @@ Public Class Restore
                 Dim time As String = arrSplit(2).Substring(8, 6)
 
                 'Create the string
-                Dim line As String = ""
-                line = Ascuii + " - " + year + " - " + month + " - " + day
+                Dim line As String = listName + " - " + year + " - " + month + " - " + day
 
                 ListBox1.Items.Add(line)
                 ' filelist is filled in the same loop and order as ListBox1, so an index into
