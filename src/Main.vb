@@ -401,8 +401,8 @@ Public Class Main
         ' counter is reused here as a row index, and its value from the read loop is discarded.
         For counter = 0 To dgv.Rows.Count - 1
             dgv.Rows(counter).Height = 26
-            dgv.Rows(counter).Cells(0).Style.Padding() = New Padding(5, 2, 0, 2)
-            dgv.Rows(counter).Cells(1).Style.Padding() = New Padding(5, 2, 0, 2)
+            dgv.Rows(counter).Cells(0).Style.Padding = New Padding(5, 2, 0, 2)
+            dgv.Rows(counter).Cells(1).Style.Padding = New Padding(5, 2, 0, 2)
         Next
 
     End Sub

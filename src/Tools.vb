@@ -18,7 +18,7 @@ Public Class Tools
         If My.Settings.DebugLog = True Then
             ' AppendAllText creates today's file on first use. The timestamp uses the current
             ' culture's date format.
-            System.IO.File.AppendAllText(LogFilePath(), DateTime.Now & " : " & logtxt.ToString() & Environment.NewLine)
+            System.IO.File.AppendAllText(LogFilePath(), DateTime.Now & " : " & logtxt & Environment.NewLine)
         End If
     End Sub
 
