@@ -325,7 +325,7 @@ Public Class Tools
             objShortCutTarget.TargetPath = TargetName
 
             'Show window in normal mode "1"
-            objShortCutTarget.WindowStyle = 1 'vbNormalFocus
+            objShortCutTarget.WindowStyle = vbNormalFocus
 
             'Save the shortcut. This actually writes
             '   the file to the desktop of the user's
@@ -356,7 +356,7 @@ Public Class Tools
             objShortCutTarget.TargetPath = Main.rootPath & "\" & My.Application.Info.AssemblyName & ".exe"
 
             'Show window in normal mode "1"
-            objShortCutTarget.WindowStyle = 1 'vbNormalFocus
+            objShortCutTarget.WindowStyle = vbNormalFocus
 
             'Save the shortcut. This actually writes
             '   the file to the desktop of the user's
