@@ -152,10 +152,6 @@ Public Class Settings
     ''' </summary>
     Private Sub Btn_Import_Click(sender As Object, e As EventArgs) Handles Btn_Import.Click
 
-        Dim today As String = DateTime.Now.ToString("yyyyMMdd")
-        Dim randomstring As String = Guid.NewGuid.ToString("N")
-        Dim tempExportFile As String = "/temp" & randomstring & ".zip"
-
         Dim downloadPath As String = Environment.GetFolderPath(Environment.SpecialFolder.UserProfile) & "\Downloads"
 
         OpenFileDialog1.Filter = "ZIP Files (*.zip*)|*.zip"
